@@ -55,9 +55,6 @@ Partial Class HK_LocationMaster
                 Dim _SaveStatus As String = HKMasterBLL.SaveEditLocation(HKMasterDto, Mode)
 
 
-                If _SaveStatus Then
-                    RunScript("ShowError('Info','Data Saved Successfully ')")
-                End If
                 Dim lastChar As String = ""
 
 

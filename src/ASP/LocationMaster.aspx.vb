@@ -1282,7 +1282,7 @@ Namespace ASP
             ' inputs and the three buttons all post back asynchronously and are replaced together.
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control12))
             panel.ID = "UpdatePanel1"
-            CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%; height:100%;")
+            If TypeOf panel Is IAttributeAccessor Then CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%; height:100%;")
             result = panel
             Return result
         End Function
