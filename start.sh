@@ -1,7 +1,6 @@
 #!/usr/bin/env bash
-# Builds the site, creates its PostgreSQL database from src/App_Data/schema.sql (when it has no tables yet,
-# or always with FRESH_DB=1), starts PostgreSQL, fastcgi-mono-server4 and nginx on 127.0.0.1:8080,
-# and prints the page's address. `bash start.sh stop` stops what it started.
+# Builds the site, creates its PostgreSQL database from src/App_Data/schema.sql when it has no tables yet,
+# starts PostgreSQL, fastcgi-mono-server4 and nginx on 127.0.0.1:8080, and prints the page's address. `bash start.sh stop` stops what it started.
 set -euo pipefail
 top=$(cd "$(dirname "$0")" && pwd)
 run="$top/.run"
@@ -28,7 +27,7 @@ if [ -n "$missing" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
 fi
 
-dotnet build "$top/src/App.vbproj" -nologo -v q
+dotnet build "$top/src/App.vbproj" -nologo -v q -clp:NoSummary
 
 cluster=$(pg_lsclusters -h | awk 'NR == 1 {print $1, $2}')
 if ! pg_lsclusters -h | awk 'NR == 1 {exit $4 != "online"}'; then
@@ -42,9 +41,9 @@ fi
 if [ -z "$(psql_admin "-tAc \"SELECT 1 FROM pg_database WHERE datname = 'locationmaster'\"")" ]; then
   psql_admin "-c \"CREATE DATABASE locationmaster OWNER locationmaster\""
 fi
-export PGPASSWORD=locationmaster
+export PGPASSWORD=locationmaster PGOPTIONS=--client-min-messages=warning
 db="psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U locationmaster locationmaster"
-if [ "${FRESH_DB:-0}" = 1 ] || [ -z "$($db -tAc "SELECT to_regclass('hk_locationmstr')")" ]; then
+if [ -z "$($db -tAc "SELECT to_regclass('hk_locationmstr')")" ]; then
   $db -f "$top/src/App_Data/schema.sql"
 fi
 

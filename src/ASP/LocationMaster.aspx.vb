@@ -475,10 +475,10 @@ Namespace ASP
             Dim container As IDataItemContainer
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             container = CType(target.BindingContainer, IDataItemContainer)
-            ' DataItemIndex is zero-based over the whole result set, not per page. With PageSize
-            ' 12, the first row of page 2 has index 12 and shows "13", so serial numbers run on
-            ' across pages.
-            target.SetDataBoundString(0, Convert.ToString(container.DataItemIndex + 1, System.Globalization.CultureInfo.CurrentCulture))
+            ' The serial number counts over the whole result set, not per page. With PageSize
+            ' 12, the first row of page 2 shows "13", so serial numbers run on across pages. It is
+            ' worked out from the page index, since Mono's GridView counts DataItemIndex per page.
+            target.SetDataBoundString(0, Convert.ToString(grdLocations.PageIndex * grdLocations.PageSize + container.DisplayIndex + 1, System.Globalization.CultureInfo.CurrentCulture))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>

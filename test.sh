@@ -1,0 +1,7 @@
+#!/usr/bin/env bash
+# Starts the site as start.sh does, runs the tests against it, and stops what it started.
+set -euo pipefail
+top=$(cd "$(dirname "$0")" && pwd)
+trap 'bash "$top/start.sh" stop' EXIT
+bash "$top/start.sh"
+dotnet test "$top/tests/LocationMaster.Tests" -nologo
