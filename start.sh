@@ -19,8 +19,8 @@ stop
 mkdir -p "$run"
 
 missing=""
-for tool in mono:mono-runtime fastcgi-mono-server4:mono-fastcgi-server4 nginx:nginx-light pg_ctlcluster:postgresql llvm-rc:llvm curl:curl; do
-  command -v "${tool%%:*}" >/dev/null || missing="$missing ${tool#*:}"
+for package in mono-fastcgi-server4 nginx-light postgresql llvm curl; do
+  dpkg -s "$package" >/dev/null 2>&1 || missing="$missing $package"
 done
 if [ -n "$missing" ]; then
   apt-get update -qq
