@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
-# Builds the site, creates its PostgreSQL database from src/App_Data/schema.sql when it has no tables yet,
-# starts PostgreSQL, fastcgi-mono-server4 and nginx on 127.0.0.1:8080, and prints the page's address. `bash start.sh stop` stops what it started.
+# Builds the site, creates its PostgreSQL database from src/App_Data/schema.sql when it has no tables yet
+# (or anew, with FRESH_DB=1), starts PostgreSQL, fastcgi-mono-server4 and nginx on 127.0.0.1:8080, and
+# prints the page's address. `bash start.sh stop` stops what it started.
 set -euo pipefail
 top=$(cd "$(dirname "$0")" && pwd)
 run="$top/.run"
@@ -43,7 +44,7 @@ if [ -z "$(psql_admin "-tAc \"SELECT 1 FROM pg_database WHERE datname = 'locatio
 fi
 export PGPASSWORD=locationmaster PGOPTIONS=--client-min-messages=warning
 db="psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U locationmaster locationmaster"
-if [ -z "$($db -tAc "SELECT to_regclass('hk_locationmstr')")" ]; then
+if [ "${FRESH_DB:-0}" = 1 ] || [ -z "$($db -tAc "SELECT to_regclass('hk_locationmstr')")" ]; then
   $db -f "$top/src/App_Data/schema.sql"
 fi
 

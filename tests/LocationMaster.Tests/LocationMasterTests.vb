@@ -54,7 +54,6 @@ Public Class LocationMasterTests
 
     <Fact>
     Public Sub AddLocationSavesItAndRefusesAnEmptyNameAnUnknownBuildingOrAShortNameInUse()
-        Page.Post("btnSearch", "txtLocationName", Token)
         Page.Save($"{Token} ADDED", Token & "AD", "B3", "F0", "Y")
         Assert.Contains("ShowError('Info','Data Saved Successfully ')", Page.Html)
         Assert.Contains(Token & " ADDED", Page.Cells("lblLocationName"))
