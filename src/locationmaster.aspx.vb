@@ -62,7 +62,7 @@ Partial Class HK_LocationMaster
 
                 If lastChar.Trim = "S" Then
 
-                    RunScript("  $('#btnAddLocation').show();$('#btnSave').hide()$('#txtLocationName').show();$('#txtLocNameSave').hide()$('#txtLocationShortName').show();$('#txtLocShortSave').hide()")
+                    RunScript("  $('#btnAddLocation').show();$('#btnSave').hide();$('#txtLocationName').show();$('#txtLocNameSave').hide();$('#txtLocationShortName').show();$('#txtLocShortSave').hide()")
                     txtLocationName.Value = ""
                     txtLocNameSave.Value = ""
                     txtLocationShortName.Value = ""
@@ -75,7 +75,7 @@ Partial Class HK_LocationMaster
 
                 ElseIf lastChar.Trim = "E" Then
                     RunScript("  $('[id*=btnSave]').attr('disabled', false);")
-                    RunScript("  $('#btnAddLocation').hide();$('#btnSave').show()$('#txtLocationName').hide();$('#txtLocNameSave').show()$('#txtLocationShortName').hide();$('#txtLocShortSave').show()")
+                    RunScript("  $('#btnAddLocation').hide();$('#btnSave').show();$('#txtLocationName').hide();$('#txtLocNameSave').show();$('#txtLocationShortName').hide();$('#txtLocShortSave').show()")
 
                     RunScript("ShowError('Error','" & _SaveStatus.Trim.Substring(0, _SaveStatus.Trim.Length - 2) & "')")
 
