@@ -18,23 +18,16 @@ Namespace Cylaza.Sysatro.CAS.Core
             "FROM HK_LOCATIONMSTR L JOIN BUILDINGMSTR B ON B.BUILD_CODE = L.BUILD_CODE " &
             "JOIN FLOORMSTR F ON F.FLOOR_CODE = L.FLOOR_CODE WHERE 1 = 1 "
 
-        Private Shared Function Execute(ByVal command As NpgsqlCommand) As DataTable
-            Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString)
-                command.Connection = connection
+        Private Shared Function Execute(ByVal sql As String, ByVal ParamArray values As Object()) As DataTable
+            Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString),
+                  adapter As New NpgsqlDataAdapter(sql, connection)
+                For i As Integer = 0 To values.Length - 1
+                    adapter.SelectCommand.Parameters.AddWithValue("p" & i, If(TypeOf values(i) Is String, CStr(values(i)).Replace("''", "'"), values(i)))
+                Next
                 Dim table As New DataTable()
-                Using adapter As New NpgsqlDataAdapter(command)
-                    adapter.Fill(table)
-                End Using
+                adapter.Fill(table)
                 Return table
             End Using
-        End Function
-
-        Private Shared Function Execute(ByVal sql As String, ByVal ParamArray values As Object()) As DataTable
-            Dim command As New NpgsqlCommand(sql)
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("p" & i, If(TypeOf values(i) Is String, CStr(values(i)).Replace("''", "'"), values(i)))
-            Next
-            Return Execute(command)
         End Function
 
         Public Function RetriveHKLocation(ByVal shortNameFilter As String, ByVal condition As String) As DataTable
