@@ -83,11 +83,11 @@ Public Class LocationMasterTests
         Page.Save($"{Token} TO UPDATE", Token & "UP", "B1", "F1", "Y")
         Page.Post("btnSearch", "txtLocationName", Token & " TO UPDATE")
         Page.ClickRow("editButton")
-        Page.Post("", "grdLocations$ctl02$txtEditLocName", "", "grdLocations$ctl02$BtnUpdate.x", "1", "grdLocations$ctl02$BtnUpdate.y", "1")
+        Page.ClickRow("BtnUpdate", "grdLocations$ctl02$txtEditLocName", "")
         Assert.Contains("ShowError('Error','Must Enter location Name ');", Page.Html)
 
-        Page.Post("", "grdLocations$ctl02$txtEditLocName", $"{Token} Updated", "grdLocations$ctl02$cmbBuilding", "B2",
-                  "grdLocations$ctl02$cmbEditStatus", "N", "grdLocations$ctl02$BtnUpdate.x", "1", "grdLocations$ctl02$BtnUpdate.y", "1")
+        Page.ClickRow("BtnUpdate", "grdLocations$ctl02$txtEditLocName", $"{Token} Updated", "grdLocations$ctl02$cmbBuilding", "B2",
+                      "grdLocations$ctl02$cmbEditStatus", "N")
         Assert.Contains("ShowError('Info','Data Updated');", Page.Html)
         Page.Post("btnSearch", "txtLocationName", Token & " UPDATED", "cmbActive", "N")
         Assert.Equal({"EAST WING"}, Page.Cells("lblBuildingName"))

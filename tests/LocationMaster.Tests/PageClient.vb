@@ -29,9 +29,9 @@ Public Class PageClient
         Return Html
     End Function
 
-    ''' <summary>Clicks an image button of the grid's first row, such as "editButton".</summary>
-    Public Function ClickRow(button As String) As String
-        Return Post("", "grdLocations$ctl02$" & button & ".x", "1", "grdLocations$ctl02$" & button & ".y", "1")
+    ''' <summary>Clicks an image button of the grid's first row, such as "editButton", with the fields given changed.</summary>
+    Public Function ClickRow(button As String, ParamArray fields As String()) As String
+        Return Post("", fields.Concat({"grdLocations$ctl02$" & button & ".x", "1", "grdLocations$ctl02$" & button & ".y", "1"}).ToArray())
     End Function
 
     Public Function Save(name As String, shortName As String, building As String, floor As String, status As String) As String
