@@ -50,6 +50,7 @@ fi
 
 cat > "$run/nginx.conf" <<EOF
 daemon off;
+user $(id -un) $(id -gn);
 pid $run/nginx.pid;
 error_log $run/nginx-error.log;
 events {}
