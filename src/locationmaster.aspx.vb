@@ -55,6 +55,9 @@ Partial Class HK_LocationMaster
                 Dim _SaveStatus As String = HKMasterBLL.SaveEditLocation(HKMasterDto, Mode)
 
 
+                If _SaveStatus.Trim.EndsWith("S") Then
+                    RunScript("ShowError('Info','Data Saved Successfully ')")
+                End If
                 Dim lastChar As String = ""
 
 
@@ -120,6 +123,9 @@ Partial Class HK_LocationMaster
             End If
         Catch ex As Exception
             dt.Dispose()
+            Dim ObjFun As New GenFunction
+            ObjFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to Load Locations.');")
 
 
         Finally
@@ -192,7 +198,7 @@ Partial Class HK_LocationMaster
 
                     End If
                     For Each dr As DataRow In dt1.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertShortName('" & ScriptArgument(dr("HLC_SHORTNAME").ToString().Replace("''", "'").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\)")) & "','" & dr("HL_CODE") & "');"">" & HighlightMatch(dr("HLC_SHORTNAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertShortName('" & ScriptArgument(dr("HLC_SHORTNAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("HL_CODE") & "');"">" & HighlightMatch(dr("HLC_SHORTNAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
                     Next
                     If dt1.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
@@ -213,7 +219,7 @@ Partial Class HK_LocationMaster
                         html.AppendLine("<Ul>")
                     End If
                     For Each dr As DataRow In dt.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertBuilding('" & ScriptArgument(dr("BUILD_NAME").ToString().Replace("''", "'").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\)")) & "','" & dr("BUILD_CODE") & "');"">" & HighlightMatch(dr("BUILD_NAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertBuilding('" & ScriptArgument(dr("BUILD_NAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("BUILD_CODE") & "');"">" & HighlightMatch(dr("BUILD_NAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
                     Next
                     If dt.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
@@ -234,7 +240,7 @@ Partial Class HK_LocationMaster
                         html.AppendLine("<Ul>")
                     End If
                     For Each dr As DataRow In dt.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertFloor('" & ScriptArgument(dr("FLOOR_DESC").ToString().Replace("''", "'").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\)")) & "','" & dr("FLOOR_CODE") & "');"">" & HighlightMatch(dr("FLOOR_DESC").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertFloor('" & ScriptArgument(dr("FLOOR_DESC").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("FLOOR_CODE") & "');"">" & HighlightMatch(dr("FLOOR_DESC").ToString(), paramData("sFilter").ToString) & "</a></li>")
                     Next
                     If dt.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
