@@ -47,8 +47,7 @@ Namespace ASP
         ''' </summary>
         Protected Overrides ReadOnly Property SupportAutoEvents As Boolean
             Get
-                Dim result As Boolean = False
-                Return result
+                Return False
             End Get
         End Property
 
@@ -496,9 +495,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control22(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HiddenField = CType(sender, HiddenField)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' Page.Eval reads from the data item currently being bound. The row's data must expose
             ' HL_CODE, and a DBNull value becomes an empty string.
             target.Value = Convert.ToString(Me.Eval("HL_CODE"), System.Globalization.CultureInfo.CurrentCulture)
@@ -516,9 +513,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control23(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HiddenField = CType(sender, HiddenField)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' The hidden field keeps the raw HLC_STATUS value, while lblStatus shows the STATUS
             ' column. A row therefore carries both the code and its display text.
             target.Value = Convert.ToString(Me.Eval("HLC_STATUS"), System.Globalization.CultureInfo.CurrentCulture)
@@ -569,9 +564,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control26(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As Label = CType(sender, Label)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("HLC_LOCATION"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -601,9 +594,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control28(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As TextBox = CType(sender, TextBox)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("HLC_LOCATION"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -646,9 +637,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control31(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As Label = CType(sender, Label)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("HLC_SHORTNAME"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -678,9 +667,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control33(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As TextBox = CType(sender, TextBox)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("HLC_SHORTNAME"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -721,9 +708,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control36(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As Label = CType(sender, Label)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("BUILD_NAME"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -749,9 +734,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control38(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HiddenField = CType(sender, HiddenField)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' This keeps the row's BUILD_CODE next to the building list in edit mode. The code
             ' survives even though the list itself has no bound value.
             target.Value = Convert.ToString(Me.Eval("BUILD_CODE"), System.Globalization.CultureInfo.CurrentCulture)
@@ -812,9 +795,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control42(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As Label = CType(sender, Label)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Text = Convert.ToString(Me.Eval("FLOOR_DESC"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
@@ -840,9 +821,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control44(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HiddenField = CType(sender, HiddenField)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' This keeps the row's FLOOR_CODE in edit mode, alongside cmbFloor.
             target.Value = Convert.ToString(Me.Eval("FLOOR_CODE"), System.Globalization.CultureInfo.CurrentCulture)
         End Sub
@@ -901,9 +880,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control48(sender As Object, e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As Label = CType(sender, Label)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' This is the text shown for the status. The value to compare against the Y/N list
             ' items is held in hidstatus.
             target.Text = Convert.ToString(Me.Eval("STATUS"), System.Globalization.CultureInfo.CurrentCulture)
@@ -1358,8 +1335,7 @@ Namespace ASP
             ' This fixed value goes into the view-state check for this page type. If the control
             ' layout changes, this value must change with it, or view state posted from the old
             ' layout could be applied to the new control tree.
-            Dim result As Integer = -1790299935
-            Return result
+            Return -1790299935
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
