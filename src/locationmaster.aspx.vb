@@ -176,7 +176,6 @@ Partial Class HK_LocationMaster
         Dim html As StringBuilder = New StringBuilder()
         Dim strJson As String
         Dim strFilter As String = ""
-        html.Append("")
 
         Try
             Select Case (paramData("Type"))
@@ -198,7 +197,7 @@ Partial Class HK_LocationMaster
 
                     End If
                     For Each dr As DataRow In dt1.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertShortName('" & ScriptArgument(dr("HLC_SHORTNAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("HL_CODE") & "');"">" & HighlightMatch(dr("HLC_SHORTNAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertShortName('" & ScriptArgument(dr("HLC_SHORTNAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("HL_CODE") & "');"">" & HighlightMatch(dr("HLC_SHORTNAME").ToString(), paramData("sFilter")) & "</a></li>")
                     Next
                     If dt1.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
@@ -219,7 +218,7 @@ Partial Class HK_LocationMaster
                         html.AppendLine("<Ul>")
                     End If
                     For Each dr As DataRow In dt.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertBuilding('" & ScriptArgument(dr("BUILD_NAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("BUILD_CODE") & "');"">" & HighlightMatch(dr("BUILD_NAME").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertBuilding('" & ScriptArgument(dr("BUILD_NAME").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("BUILD_CODE") & "');"">" & HighlightMatch(dr("BUILD_NAME").ToString(), paramData("sFilter")) & "</a></li>")
                     Next
                     If dt.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
@@ -240,7 +239,7 @@ Partial Class HK_LocationMaster
                         html.AppendLine("<Ul>")
                     End If
                     For Each dr As DataRow In dt.Rows
-                        html.AppendLine("<li><a href=""javascript:InsertFloor('" & ScriptArgument(dr("FLOOR_DESC").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("FLOOR_CODE") & "');"">" & HighlightMatch(dr("FLOOR_DESC").ToString(), paramData("sFilter").ToString) & "</a></li>")
+                        html.AppendLine("<li><a href=""javascript:InsertFloor('" & ScriptArgument(dr("FLOOR_DESC").ToString().Replace("''", "'").Replace("\", "\\").Replace(".", "\.").Replace("(", "\(").Replace(")", "\)").Replace("'", "\'")) & "','" & dr("FLOOR_CODE") & "');"">" & HighlightMatch(dr("FLOOR_DESC").ToString(), paramData("sFilter")) & "</a></li>")
                     Next
                     If dt.Rows.Count() > 0 Then
                         html.AppendLine("</Ul>")
@@ -266,7 +265,7 @@ Partial Class HK_LocationMaster
     End Function
 #End Region
     Protected Sub btnSave_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.ServerClick
-        If txtLocNameSave.Value.Trim().Length > 0 And txtLocShortSave.Value.Trim().Length > 0 And hidBuildingCode.Value.Trim().Length > 0 And hidFloorCode.Value.Trim().Trim().Length > 0 Then
+        If txtLocNameSave.Value.Trim().Length > 0 And txtLocShortSave.Value.Trim().Length > 0 And hidBuildingCode.Value.Trim().Length > 0 And hidFloorCode.Value.Trim().Length > 0 Then
             SaveEditLocation("N", 0)
         ElseIf txtLocNameSave.Value.Trim().Length = 0 Then
             RunScript("ShowError('Warning','Please Enter Location Name');")
@@ -310,12 +309,10 @@ Partial Class HK_LocationMaster
             Dim locationBll As HouseKeepingBLL = New HouseKeepingBLL()
             grdLocations.EditIndex = e.NewEditIndex
             FillGrid(fltrreturn)
-            Dim rowIndex As Integer = Convert.ToInt32(e.NewEditIndex)
+            Dim rowIndex As Integer = e.NewEditIndex
             Dim row As GridViewRow = grdLocations.Rows(rowIndex)
             Dim cmbEditStatus As DropDownList = CType(grdLocations.Rows(row.RowIndex).FindControl("cmbEditStatus"), DropDownList)
             Dim hidstatus As HiddenField = CType(grdLocations.Rows(row.RowIndex).FindControl("hidstatus"), HiddenField)
-            Dim lblStatus As Label = CType(grdLocations.Rows(row.RowIndex).FindControl("lblStatus"), Label)
-            Dim index As Integer = cmbEditStatus.Items.Count
             cmbEditStatus.SelectedValue = hidstatus.Value
 
             Dim cmbEditBuilding As DropDownList = CType(grdLocations.Rows(row.RowIndex).FindControl("cmbBuilding"), DropDownList)
